@@ -225,7 +225,7 @@ Partial Class RadioSerialControl
         Me.FreqDisp.Location = New System.Drawing.Point(12, 55)
         Me.FreqDisp.Name = "FreqDisp"
         Me.FreqDisp.RightToLeft = System.Windows.Forms.RightToLeft.Yes
-        Me.FreqDisp.Size = New System.Drawing.Size(340, 52)
+        Me.FreqDisp.Size = New System.Drawing.Size(340, 56)
         Me.FreqDisp.TabIndex = 51
         Me.FreqDisp.Text = "0000,000.000"
         '
