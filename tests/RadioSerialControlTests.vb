@@ -209,10 +209,10 @@ Public Class RadioSerialControlTests
     <Fact>
     Sub ReceivedShowsWhatTheRadioSendsBackAndClearEmptiesIt()
         ConnectExample()
-        Sent(15)
-        Do While Radio.COMPort.BytesToRead < 15
-            Threading.Thread.Sleep(50)
-        Loop
+        For Wait As Integer = 1 To 30
+            If Radio.COMPort.BytesToRead >= 15 Then Exit For
+            Threading.Thread.Sleep(100)
+        Next
         Dim Receiver As MethodInfo = GetType(RadioSerialControl).GetMethod("Receiver", BindingFlags.NonPublic Or BindingFlags.Instance)
         Dim PortThread As Task = Task.Run(Sub() Receiver.Invoke(Radio, {Radio.COMPort, Nothing}))
         Do Until PortThread.IsCompleted
