@@ -437,8 +437,8 @@ Public Class RadioSerialControl
                     SendFreq(sender, e)
                     If ModeList.Enabled = True Then SendMode(sender, e)
                     If BWList.Enabled = True Then SendBW(sender, e)
+                    ConnectButton.Text = "DISCONNECT"
                 End If
-                ConnectButton.Text = "DISCONNECT"
             End If
         Else
             MsgBox("Select COM port before connecting to Radio")

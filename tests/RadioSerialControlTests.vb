@@ -151,9 +151,12 @@ Public Class RadioSerialControlTests
     End Sub
 
     <Fact>
-    Sub ConnectWithNoPortChosenAsksForOne()
+    Sub ConnectAsksForAPortAndStaysConnectWhenThePortFailsToOpen()
         Assert.Equal({"Select COM port before connecting to Radio"}, Answer(Sub() Radio.ConnectButton.PerformClick()))
+        Settings.COMPortsBox.Text = Port & "-missing"
+        Assert.Equal({"No such file or directory"}, Answer(Sub() Radio.ConnectButton.PerformClick()))
         Assert.False(Radio.COMPort.IsOpen)
+        Assert.Equal("CONNECT", Radio.ConnectButton.Text)
     End Sub
 
     <Fact>
