@@ -12,6 +12,8 @@ Public Class RadioSerialControlTests
     Private ReadOnly Port As String = Environment.GetEnvironmentVariable("RADIO_PORT")
     Private ReadOnly RadioLog As String = Environment.GetEnvironmentVariable("RADIO_LOG")
     Private ReadOnly Example As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../../src/Example.rcf")
+    ''' <summary>What CONNECT sends the stand-in radio with the example radio file loaded.</summary>
+    Private Const ConnectSends As String = "$F500000" & vbCr & "$M0" & vbCr & "$W0" & vbCr
     Private ReadOnly LogStart As Long = New FileInfo(RadioLog).Length
     Private ReadOnly Radio As RadioSerialControl = Global.RadioControl.My.MyProject.Forms.RadioSerialControl
     Private ReadOnly Settings As Form2 = Global.RadioControl.My.MyProject.Forms.Form2
@@ -76,8 +78,8 @@ Public Class RadioSerialControlTests
         Return FileName
     End Function
 
-    Private Sub ConnectExample()
-        OpenRadioFile(Example)
+    Private Sub Connect(Optional ByVal FileName As String = Nothing)
+        OpenRadioFile(If(FileName, Example))
         Settings.COMPortsBox.Text = Port
         Radio.ConnectButton.PerformClick()
     End Sub
@@ -104,7 +106,7 @@ Public Class RadioSerialControlTests
 
     <Fact>
     Sub ComPortMenuClosesThePortAndItsChoiceIsUsedByTheNextConnect()
-        ConnectExample()
+        Connect()
         Dim SeenInDialog As String = ""
         Answer(Sub() Radio.COMPortToolStripMenuItem1.PerformClick(), InDialog:=
             Sub()
@@ -138,12 +140,12 @@ Public Class RadioSerialControlTests
 
     <Fact>
     Sub ConnectSendsFrequencyModeAndBandwidthAndDisconnectCloses()
-        ConnectExample()
+        Connect()
         Assert.True(Radio.COMPort.IsOpen)
         For Each Lamp As Button In {Radio.RTSLamp, Radio.DTRLamp, Radio.DSRLamp, Radio.CTSLamp}
             Assert.Equal(Color.LightGreen, Lamp.BackColor)
         Next
-        Assert.Equal("$F500000" & vbCr & "$M0" & vbCr & "$W0" & vbCr, Sent(15))
+        Assert.Equal(ConnectSends, Sent(15))
         Assert.Equal("DISCONNECT", Radio.ConnectButton.Text)
         Radio.ConnectButton.PerformClick()
         Assert.False(Radio.COMPort.IsOpen)
@@ -161,22 +163,20 @@ Public Class RadioSerialControlTests
 
     <Fact>
     Sub TrailerOtherThanLPutsTheValueFirstAndLeadBytesGoOutAsRead()
-        OpenRadioFile(WriteRadioFile("0=FE", "1=FD", "2=T", "4=7000", "5=7300", "6=05", "7=0", "10=06", "11=LSB,00;USB,01"))
-        Settings.COMPortsBox.Text = Port
-        Radio.ConnectButton.PerformClick()
+        Connect(WriteRadioFile("0=FE", "1=FD", "2=T", "4=7000", "5=7300", "6=05", "7=0", "10=06", "11=LSB,00;USB,01"))
         Assert.Equal(Chr(&HFE) & "700000005" & Chr(&HFD) & Chr(&HFE) & "0006" & Chr(&HFD), Sent(17))
     End Sub
 
     <Fact>
     Sub LoadFreqSendsFrequenciesWithinTheLimitsOnly()
-        ConnectExample()
+        Connect()
         Radio.TextBox1.Text = "7050"
         Radio.FreqLoad.PerformClick()
         Assert.Equal("7,050.000", Radio.FreqDisp.Text)
         Radio.TextBox1.Text = "30000.001"
         Assert.Equal({"Frequency beyond limits"}, Answer(Sub() Radio.FreqLoad.PerformClick()))
         Assert.Equal("7,050.000", Radio.TextBox1.Text)
-        Assert.Equal("$F500000" & vbCr & "$M0" & vbCr & "$W0" & vbCr & "$F7050000" & vbCr, Sent(25))
+        Assert.Equal(ConnectSends & "$F7050000" & vbCr, Sent(25))
     End Sub
 
     <Fact>
@@ -191,27 +191,27 @@ Public Class RadioSerialControlTests
 
     <Fact>
     Sub StepButtonsChangeTheFrequencyByTheirDigitWithinTheLimits()
-        ConnectExample()
+        Connect()
         Radio.TkHzU.PerformClick()
         Assert.Equal("510.000", Radio.FreqDisp.Text)
         Radio.THzd.PerformClick()
         Assert.Equal("509.990", Radio.FreqDisp.Text)
         Assert.Equal({"Frequency beyond limits"}, Answer(Sub() Radio.TkHzD.PerformClick()))
         Assert.Equal("509.990", Radio.FreqDisp.Text)
-        Assert.Equal("$F500000" & vbCr & "$M0" & vbCr & "$W0" & vbCr & "$F510000" & vbCr & "$F509990" & vbCr, Sent(33))
+        Assert.Equal(ConnectSends & "$F510000" & vbCr & "$F509990" & vbCr, Sent(33))
     End Sub
 
     <Fact>
     Sub ModeAndBandwidthChoicesAreSentWhileConnected()
-        ConnectExample()
+        Connect()
         Radio.ModeList.SelectedIndex = 3
         Radio.BWList.SelectedIndex = 2
-        Assert.Equal("$F500000" & vbCr & "$M0" & vbCr & "$W0" & vbCr & "$M3" & vbCr & "$W2" & vbCr, Sent(23))
+        Assert.Equal(ConnectSends & "$M3" & vbCr & "$W2" & vbCr, Sent(23))
     End Sub
 
     <Fact>
     Sub ReceivedShowsWhatTheRadioSendsBackAndClearEmptiesIt()
-        ConnectExample()
+        Connect()
         For Wait As Integer = 1 To 30
             If Radio.COMPort.BytesToRead >= 15 Then Exit For
             Threading.Thread.Sleep(100)
@@ -221,7 +221,7 @@ Public Class RadioSerialControlTests
         Do Until PortThread.IsCompleted
             Application.DoEvents()
         Loop
-        Assert.Equal("$F500000" & vbCr & "$M0" & vbCr & "$W0" & vbCr, Radio.Received.Text)
+        Assert.Equal(ConnectSends, Radio.Received.Text)
         Radio.ClearButton.PerformClick()
         Assert.Equal("", Radio.Received.Text)
     End Sub
@@ -235,7 +235,7 @@ Public Class RadioSerialControlTests
 
     <Fact>
     Sub ExitAsksFirstAndYesClosesTheWindowAndThePort()
-        ConnectExample()
+        Connect()
         Assert.Equal({"Do you really want to close the program"}, Answer(Sub() Radio.ProgramExit.PerformClick(), DialogResult.No))
         Assert.True(Radio.Visible)
         Answer(Sub() Radio.ProgramExit.PerformClick(), DialogResult.Yes)
