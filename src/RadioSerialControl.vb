@@ -21,10 +21,10 @@ Public Class RadioSerialControl
     Private HighFreq As String = ""
     Private FreqCmd As String = ""
     ''' <summary>
-    ''' Nothing makes this 0; a 7= line must be loaded before SendFreq runs, since it divides by
-    ''' this value.
+    ''' SendFreq divides by this value; until a 7= line is loaded it is 1 and the frequency is sent
+    ''' unchanged.
     ''' </summary>
-    Private FreqBase As Decimal = Nothing
+    Private FreqBase As Decimal = 1
     Private FreqStepCmd As String = ""
     Private StepBase As Integer = 0
     Private ModeCmd As String = ""

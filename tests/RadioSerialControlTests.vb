@@ -153,12 +153,15 @@ Public Class RadioSerialControlTests
     End Sub
 
     <Fact>
-    Sub ConnectAsksForAPortAndStaysConnectWhenThePortFailsToOpen()
+    Sub ConnectAsksForAPortStaysConnectWhenThePortFailsToOpenAndNeedsNoRadioFile()
         Assert.Equal({"Select COM port before connecting to Radio"}, Answer(Sub() Radio.ConnectButton.PerformClick()))
         Settings.COMPortsBox.Text = Port & "-missing"
         Assert.Equal({"No such file or directory"}, Answer(Sub() Radio.ConnectButton.PerformClick()))
         Assert.False(Radio.COMPort.IsOpen)
         Assert.Equal("CONNECT", Radio.ConnectButton.Text)
+        Settings.COMPortsBox.Text = Port
+        Radio.ConnectButton.PerformClick()
+        Assert.Equal("DISCONNECT", Radio.ConnectButton.Text)
     End Sub
 
     <Fact>
