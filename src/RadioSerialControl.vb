@@ -203,6 +203,11 @@ Public Class RadioSerialControl
     ''' RTS and DTR are outputs, and their lamps are set where the code drives those lines.
     ''' </summary>
     Private Sub ModemLamps(ByVal sender As Object, ByVal e As System.IO.Ports.SerialPinChangedEventArgs) Handles COMPort.PinChanged
+        ' PinChanged runs on a thread other than the UI thread, so the lamps are set through Invoke.
+        If Me.InvokeRequired Then
+            Me.Invoke(New SerialPinChangedEventHandler(AddressOf ModemLamps), sender, e)
+            Exit Sub
+        End If
         If COMPort.DsrHolding Then
             DSRLamp.BackColor = Color.LightGreen
         Else

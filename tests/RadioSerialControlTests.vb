@@ -95,6 +95,20 @@ Public Class RadioSerialControlTests
         Return Text.Encoding.GetEncoding(28591).GetString(Bytes)
     End Function
 
+    ''' <summary>
+    ''' Runs a port event handler as the port would, on a worker thread with cross-thread checks on,
+    ''' while this thread goes on handling the form's messages; rethrows what the handler threw.
+    ''' </summary>
+    Private Sub OnPortThread(ByVal Handler As String)
+        Dim Method As MethodInfo = GetType(RadioSerialControl).GetMethod(Handler, BindingFlags.NonPublic Or BindingFlags.Instance)
+        Control.CheckForIllegalCrossThreadCalls = True
+        Dim PortThread As Task = Task.Run(Sub() Method.Invoke(Radio, {Radio.COMPort, Nothing}))
+        Do Until PortThread.IsCompleted
+            Application.DoEvents()
+        Loop
+        PortThread.Wait()
+    End Sub
+
     <Fact>
     Sub StartShowsGreyLampsAndFillsTheComPortLists()
         For Each Lamp As Button In {Radio.RTSLamp, Radio.DTRLamp, Radio.DSRLamp, Radio.CTSLamp}
@@ -147,6 +161,9 @@ Public Class RadioSerialControlTests
         Next
         Assert.Equal(ConnectSends, Sent(15))
         Assert.Equal("DISCONNECT", Radio.ConnectButton.Text)
+        Radio.DSRLamp.BackColor = Color.Gray
+        OnPortThread("ModemLamps")
+        Assert.Equal(Color.LightGreen, Radio.DSRLamp.BackColor)
         Radio.ConnectButton.PerformClick()
         Assert.False(Radio.COMPort.IsOpen)
         Assert.Equal("CONNECT", Radio.ConnectButton.Text)
@@ -219,11 +236,7 @@ Public Class RadioSerialControlTests
             If Radio.COMPort.BytesToRead >= 15 Then Exit For
             Threading.Thread.Sleep(100)
         Next
-        Dim Receiver As MethodInfo = GetType(RadioSerialControl).GetMethod("Receiver", BindingFlags.NonPublic Or BindingFlags.Instance)
-        Dim PortThread As Task = Task.Run(Sub() Receiver.Invoke(Radio, {Radio.COMPort, Nothing}))
-        Do Until PortThread.IsCompleted
-            Application.DoEvents()
-        Loop
+        OnPortThread("Receiver")
         Assert.Equal(ConnectSends, Radio.Received.Text)
         Radio.ClearButton.PerformClick()
         Assert.Equal("", Radio.Received.Text)
