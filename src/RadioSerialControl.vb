@@ -317,10 +317,11 @@ Public Class RadioSerialControl
                             j = 0
                             ' The list is name,command pairs separated by "," or ";", e.g.
                             ' "USB,1;LSB,2" gives names USB and LSB with commands "1" and "2".
-                            ' Names sit at even positions and commands at odd ones.
+                            ' Names sit at even positions and commands at odd ones; a name with no
+                            ' command after it, as after a trailing separator, is dropped.
                             StrArray = StrSearch.Split(Separator) 'Splits the modes from the rcf file
                             'Now split out the Mode strings from the commands
-                            For index = 0 To (StrArray.Length / 2) - 1
+                            For index = 0 To (StrArray.Length \ 2) - 1
                                 Mode_String(index) = StrArray(index * 2)
                                 Mode_Cmd(index) = StrArray(index * 2 + 1)
                                 j = j + 1
@@ -346,7 +347,7 @@ Public Class RadioSerialControl
                             StrSearch = TempStr.Substring(NumPosition + 1, Length - NumPosition - 1)
                             StrArray2 = StrSearch.Split(Separator) 'Splits the bandwidths from the rcf file
                             'Now split out the Bandwidth strings from the commands
-                            For index = 0 To (StrArray2.Length / 2) - 1
+                            For index = 0 To (StrArray2.Length \ 2) - 1
                                 BandW_String(index) = StrArray2(index * 2)
                                 BandW_Cmd(index) = StrArray2(index * 2 + 1)
                                 j = j + 1

@@ -147,9 +147,10 @@ Public Class RadioSerialControlTests
 
     <Fact>
     Sub OpenReportsBadLinesSkipsCommentsAndGoesOn()
-        Dim Messages = OpenRadioFile(WriteRadioFile("% 99=comment", "no equals sign", "99=unknown", "4=1000"))
+        Dim Messages = OpenRadioFile(WriteRadioFile("% 99=comment", "no equals sign", "99=unknown", "4=1000", "11=AM,0;USB,1;", "13=Wide,0;Narrow,1;"))
         Assert.Equal({"Radio File is in error", "not done yet"}, Messages)
         Assert.Equal("1,000.000", Radio.FreqDisp.Text)
+        Assert.Equal({"AM", "USB", "Wide", "Narrow"}, Radio.ModeList.Items.Cast(Of String).Concat(Radio.BWList.Items.Cast(Of String)))
     End Sub
 
     <Fact>
