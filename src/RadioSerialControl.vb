@@ -327,6 +327,7 @@ Public Class RadioSerialControl
                                 j = j + 1
                             Next
                             'Dump the modes string into the modes list box
+                            ModeList.Items.Clear()
                             For index = 0 To (j - 1)
                                 ModeList.Items.Add(Mode_String(index))
                             Next
@@ -353,6 +354,7 @@ Public Class RadioSerialControl
                                 j = j + 1
                             Next
                             'Dump the bandwidths string into the bandwidth list box
+                            BWList.Items.Clear()
                             For index = 0 To (j - 1)
                                 BWList.Items.Add(BandW_String(index))
                             Next

@@ -137,6 +137,7 @@ Public Class RadioSerialControlTests
 
     <Fact>
     Sub OpenLoadsTheExampleRadioFile()
+        OpenRadioFile(Example)
         Assert.Empty(OpenRadioFile(Example))
         Assert.Equal("500.000", Radio.FreqDisp.Text)
         Assert.Equal("500.000", Radio.TextBox1.Text)
