@@ -461,9 +461,9 @@ Public Class RadioSerialControl
 
     Private Sub FreqLoad_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FreqLoad.Click
         If TextBox1.Text <> "" Then
-            ' The text is read back with CDec in the current culture, while the N3 text written to
-            ' the box uses en-US grouping, e.g. "7,050.000".
-            FrequencyNew = CDec(TextBox1.Text)
+            ' The text is read back in en-US, the form in which the N3 text is written to the box,
+            ' e.g. "7,050.000".
+            FrequencyNew = Decimal.Parse(TextBox1.Text, System.Globalization.CultureInfo.CreateSpecificCulture("en-US"))
             ' Both limits are inclusive; until the 5= line is loaded the high limit is 0.
             If FrequencyNew <= High_Freq_Limit And FrequencyNew >= Low_Freq_Limit Then
                 Frequency = FrequencyNew
@@ -485,16 +485,16 @@ Public Class RadioSerialControl
         'and trailer characters.
         Dim NewFreq As Decimal  'The unitless frequency value sent to radio
         Dim StringBasedCmd As String  'The Frequency sent to the radio via the RS-232
-        ' NewFreq is later turned into text with ToString in the current culture, so any decimal
-        ' part uses that culture's separator.
+        ' NewFreq is turned into text in en-US, so any decimal part is sent with a "." whatever the
+        ' culture of the machine.
         NewFreq = Frequency / FreqBase 'Convert frequency to radio dependent value
         If COMPort.IsOpen Then
             If LeadTrail = "L" Then
-                StringBasedCmd = LeadIn & FreqCmd & NewFreq.ToString & LeadOut
+                StringBasedCmd = LeadIn & FreqCmd & NewFreq.ToString(System.Globalization.CultureInfo.CreateSpecificCulture("en-US")) & LeadOut
                 TransmitString = StringBasedCmd
                 Transmitter(sender, e)
             Else
-                StringBasedCmd = LeadIn & NewFreq.ToString & FreqCmd & LeadOut
+                StringBasedCmd = LeadIn & NewFreq.ToString(System.Globalization.CultureInfo.CreateSpecificCulture("en-US")) & FreqCmd & LeadOut
                 TransmitString = StringBasedCmd
                 Transmitter(sender, e)
             End If
@@ -609,52 +609,52 @@ Public Class RadioSerialControl
     End Sub
 
     Private Sub THzd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles THzd.Click
-        ' Down steps write the plain ToString of the new value instead of the N3 form;
+        ' Down steps write the plain en-US ToString of the new value instead of the N3 form;
         ' FreqLoad_Click rewrites it in N3 once it is accepted.
         FrequencyNew = CType(CDbl(Frequency) - 0.01, Decimal)
-        TextBox1.Text = FrequencyNew.ToString
+        TextBox1.Text = FrequencyNew.ToString(System.Globalization.CultureInfo.CreateSpecificCulture("en-US"))
         FreqDisp.Text = Frequency.ToString("N3", System.Globalization.CultureInfo.CreateSpecificCulture("en-US"))
         FreqLoad_Click(sender, e)
     End Sub
 
     Private Sub HHzd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles HHzd.Click
         FrequencyNew = CType(CDbl(Frequency) - 0.1, Decimal)
-        TextBox1.Text = FrequencyNew.ToString
+        TextBox1.Text = FrequencyNew.ToString(System.Globalization.CultureInfo.CreateSpecificCulture("en-US"))
         FreqDisp.Text = Frequency.ToString("N3", System.Globalization.CultureInfo.CreateSpecificCulture("en-US"))
         FreqLoad_Click(sender, e)
     End Sub
 
     Private Sub kHzD_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles kHzD.Click
         FrequencyNew = CType(CDbl(Frequency) - 1, Decimal)
-        TextBox1.Text = FrequencyNew.ToString
+        TextBox1.Text = FrequencyNew.ToString(System.Globalization.CultureInfo.CreateSpecificCulture("en-US"))
         FreqDisp.Text = Frequency.ToString("N3", System.Globalization.CultureInfo.CreateSpecificCulture("en-US"))
         FreqLoad_Click(sender, e)
     End Sub
 
     Private Sub TkHzD_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TkHzD.Click
         FrequencyNew = CType(CDbl(Frequency) - 10, Decimal)
-        TextBox1.Text = FrequencyNew.ToString
+        TextBox1.Text = FrequencyNew.ToString(System.Globalization.CultureInfo.CreateSpecificCulture("en-US"))
         FreqDisp.Text = Frequency.ToString("N3", System.Globalization.CultureInfo.CreateSpecificCulture("en-US"))
         FreqLoad_Click(sender, e)
     End Sub
 
     Private Sub HkHzD_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles HkHzD.Click
         FrequencyNew = CType(CDbl(Frequency) - 100, Decimal)
-        TextBox1.Text = FrequencyNew.ToString
+        TextBox1.Text = FrequencyNew.ToString(System.Globalization.CultureInfo.CreateSpecificCulture("en-US"))
         FreqDisp.Text = Frequency.ToString("N3", System.Globalization.CultureInfo.CreateSpecificCulture("en-US"))
         FreqLoad_Click(sender, e)
     End Sub
 
     Private Sub MHzD_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MHzD.Click
         FrequencyNew = CType(CDbl(Frequency) - 1000, Decimal)
-        TextBox1.Text = FrequencyNew.ToString
+        TextBox1.Text = FrequencyNew.ToString(System.Globalization.CultureInfo.CreateSpecificCulture("en-US"))
         FreqDisp.Text = Frequency.ToString("N3", System.Globalization.CultureInfo.CreateSpecificCulture("en-US"))
         FreqLoad_Click(sender, e)
     End Sub
 
     Private Sub TMHzD_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TMHzD.Click
         FrequencyNew = CType(CDbl(Frequency) - 10000, Decimal)
-        TextBox1.Text = FrequencyNew.ToString
+        TextBox1.Text = FrequencyNew.ToString(System.Globalization.CultureInfo.CreateSpecificCulture("en-US"))
         FreqDisp.Text = Frequency.ToString("N3", System.Globalization.CultureInfo.CreateSpecificCulture("en-US"))
         FreqLoad_Click(sender, e)
     End Sub

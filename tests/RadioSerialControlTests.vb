@@ -17,6 +17,7 @@ Public Class RadioSerialControlTests
     Private ReadOnly LogStart As Long = New FileInfo(RadioLog).Length
     Private ReadOnly Radio As RadioSerialControl = Global.RadioControl.My.MyProject.Forms.RadioSerialControl
     Private ReadOnly Settings As Form2 = Global.RadioControl.My.MyProject.Forms.Form2
+    Private ReadOnly Culture As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
 
     Sub New()
         Radio.Show()
@@ -26,6 +27,7 @@ Public Class RadioSerialControlTests
         Radio.COMPort.Close()
         Radio.Dispose()
         Settings.Dispose()
+        Threading.Thread.CurrentThread.CurrentCulture = Culture
     End Sub
 
     ''' <summary>
@@ -212,15 +214,16 @@ Public Class RadioSerialControlTests
     End Sub
 
     <Fact>
-    Sub StepButtonsChangeTheFrequencyByTheirDigitWithinTheLimits()
-        Connect()
-        Radio.TkHzU.PerformClick()
+    Sub StepButtonsChangeTheFrequencyByTheirDigitWithinTheLimitsInAnyCulture()
+        Connect(WriteRadioFile(File.ReadAllLines(Example).Concat({"7=3"}).ToArray()))
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("de-DE")
+        Assert.Empty(Answer(Sub() Radio.TkHzU.PerformClick()))
         Assert.Equal("510.000", Radio.FreqDisp.Text)
-        Radio.THzd.PerformClick()
+        Assert.Empty(Answer(Sub() Radio.THzd.PerformClick()))
         Assert.Equal("509.990", Radio.FreqDisp.Text)
         Assert.Equal({"Frequency beyond limits"}, Answer(Sub() Radio.TkHzD.PerformClick()))
         Assert.Equal("509.990", Radio.FreqDisp.Text)
-        Assert.Equal(ConnectSends & "$F510000" & vbCr & "$F509990" & vbCr, Sent(33))
+        Assert.Equal("$F500" & vbCr & "$M0" & vbCr & "$W0" & vbCr & "$F510.000" & vbCr & "$F509.99" & vbCr, Sent(32))
     End Sub
 
     <Fact>
