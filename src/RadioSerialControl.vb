@@ -251,134 +251,134 @@ Public Class RadioSerialControl
         If OpenFileDialog1.ShowDialog() <> Windows.Forms.DialogResult.OK Then Exit Sub
         ' RadioFileName is set by the FileOk handler, which runs while ShowDialog is still open,
         ' so by the time ShowDialog returns OK the chosen path is already stored.
-        Dim reader As IO.StreamReader = My.Computer.FileSystem.OpenTextFileReader(RadioFileName)
-        Do While reader.Peek() <> -1
-            TempStr = reader.ReadLine()     ' Read next line.
-            Length = Len(TempStr)
-            ' CommaPosition holds the position of "%"; a "%" anywhere on a line makes the whole
-            ' line a comment, so no command value can contain "%". Empty lines are skipped too.
-            CommaPosition = TempStr.IndexOf("%")  'Detect comments
-            If CommaPosition = -1 And Len(TempStr) > 0 Then  'Check if a comment
-                test2 = New Char() {Chr(0)}
-                ' Only the first "=" splits the line, so a value may itself contain "=". A line
-                ' with no "=" reports an error and parsing carries on with the next line.
-                NumPosition = TempStr.IndexOf("=") 'Get the command case number
-                If NumPosition <> -1 Then
-                    test2 = CType(TempStr.Substring(0, NumPosition), Char())  'Isolate the command case in a string
-                    NumCmd = New String(test2)
-                    ' The text before "=" must parse as an integer; anything else makes CInt throw
-                    ' and ends the load.
-                    Number = CInt(NumCmd)  'Convert the command case string to an integer for switching
-                    Select Case Number 'Command case is from the RCF file
-                        Case 0 'Lead in
-                            ' The Substring takes everything after "=" to the end of the line.
-                            ' Here that text is one hex byte from "00" to "FF", e.g. "41" becomes
-                            ' "A".
-                            LeadIn = Chr(Convert.ToByte(TempStr.Substring(NumPosition + 1, Length - NumPosition - 1), 16))  'converts string of Hex to ASCII
-                        Case 1 'Lead out
-                            LeadOut = Chr(Convert.ToInt32(TempStr.Substring(NumPosition + 1, Length - NumPosition - 1), 16))  'converts string of Hex to ASCII
-                        Case 2 'Trailer
-                            ' SendFreq, SendMode and SendBW compare this to "L": "L" puts the
-                            ' command text before the value, any other text puts it after.
-                            LeadTrail = TempStr.Substring(NumPosition + 1, Length - NumPosition - 1)
-                        Case 3 'Query
-                            QueryCmd = TempStr.Substring(NumPosition + 1, Length - NumPosition - 1)
-                        Case 4 'Low Freq Limit
-                            LowFreq = TempStr.Substring(NumPosition + 1, Length - NumPosition - 1)  'actual command for low freq limit
-                            Low_Freq_Limit = CDec(LowFreq)  'convert this command to the commanded Hz
-                            FreqDisp.Text = Low_Freq_Limit.ToString("N3", System.Globalization.CultureInfo.CreateSpecificCulture("en-US"))
-                            ' Loading the 4= line also moves the current frequency to the low
-                            ' limit and shows it in both the display and the entry box.
-                            Frequency = Low_Freq_Limit
-                            TextBox1.Text = Frequency.ToString("N3", System.Globalization.CultureInfo.CreateSpecificCulture("en-US"))
-                        Case 5 'high freq limit
-                            HighFreq = TempStr.Substring(NumPosition + 1, Length - NumPosition - 1) 'actual command for high freq limit
-                            High_Freq_Limit = CDec(HighFreq)
-                        Case 6 'frequency command
-                            FreqCmd = TempStr.Substring(NumPosition + 1, Length - NumPosition - 1)
-                        Case 7
-                            ' FreqBase is 10 to the power (n - 3), the divisor SendFreq applies to
-                            ' Frequency: n = 0 gives 0.001, so 7050.000 is sent as the value
-                            ' 7050000; n = 3 gives 1 and the value is sent unchanged.
-                            FreqBase = 10 ^ (CInt(TempStr.Substring(NumPosition + 1, Length - NumPosition - 1)) - 3)
-                        Case 8
-                            FreqStepCmd = TempStr.Substring(NumPosition + 1, Length - NumPosition - 1)
-                        Case 9
-                            StepBase = 10 ^ CInt(TempStr.Substring(NumPosition + 1, Length - NumPosition - 1))
-                        Case 10 'mode select
-                            ModeCmd = TempStr.Substring(NumPosition + 1, Length - NumPosition - 1)
-                        Case 11
-                            ModeList.Enabled = True
-                            ReDim test2(25)
-                            Index = 0
-                            ReDim StrArray(30)
+        Using reader As IO.StreamReader = My.Computer.FileSystem.OpenTextFileReader(RadioFileName)
+            Do While reader.Peek() <> -1
+                TempStr = reader.ReadLine()     ' Read next line.
+                Length = Len(TempStr)
+                ' CommaPosition holds the position of "%"; a "%" anywhere on a line makes the whole
+                ' line a comment, so no command value can contain "%". Empty lines are skipped too.
+                CommaPosition = TempStr.IndexOf("%")  'Detect comments
+                If CommaPosition = -1 And Len(TempStr) > 0 Then  'Check if a comment
+                    test2 = New Char() {Chr(0)}
+                    ' Only the first "=" splits the line, so a value may itself contain "=". A line
+                    ' with no "=" reports an error and parsing carries on with the next line.
+                    NumPosition = TempStr.IndexOf("=") 'Get the command case number
+                    If NumPosition <> -1 Then
+                        test2 = CType(TempStr.Substring(0, NumPosition), Char())  'Isolate the command case in a string
+                        NumCmd = New String(test2)
+                        ' The text before "=" must parse as an integer; anything else makes CInt throw
+                        ' and ends the load.
+                        Number = CInt(NumCmd)  'Convert the command case string to an integer for switching
+                        Select Case Number 'Command case is from the RCF file
+                            Case 0 'Lead in
+                                ' The Substring takes everything after "=" to the end of the line.
+                                ' Here that text is one hex byte from "00" to "FF", e.g. "41" becomes
+                                ' "A".
+                                LeadIn = Chr(Convert.ToByte(TempStr.Substring(NumPosition + 1, Length - NumPosition - 1), 16))  'converts string of Hex to ASCII
+                            Case 1 'Lead out
+                                LeadOut = Chr(Convert.ToInt32(TempStr.Substring(NumPosition + 1, Length - NumPosition - 1), 16))  'converts string of Hex to ASCII
+                            Case 2 'Trailer
+                                ' SendFreq, SendMode and SendBW compare this to "L": "L" puts the
+                                ' command text before the value, any other text puts it after.
+                                LeadTrail = TempStr.Substring(NumPosition + 1, Length - NumPosition - 1)
+                            Case 3 'Query
+                                QueryCmd = TempStr.Substring(NumPosition + 1, Length - NumPosition - 1)
+                            Case 4 'Low Freq Limit
+                                LowFreq = TempStr.Substring(NumPosition + 1, Length - NumPosition - 1)  'actual command for low freq limit
+                                Low_Freq_Limit = CDec(LowFreq)  'convert this command to the commanded Hz
+                                FreqDisp.Text = Low_Freq_Limit.ToString("N3", System.Globalization.CultureInfo.CreateSpecificCulture("en-US"))
+                                ' Loading the 4= line also moves the current frequency to the low
+                                ' limit and shows it in both the display and the entry box.
+                                Frequency = Low_Freq_Limit
+                                TextBox1.Text = Frequency.ToString("N3", System.Globalization.CultureInfo.CreateSpecificCulture("en-US"))
+                            Case 5 'high freq limit
+                                HighFreq = TempStr.Substring(NumPosition + 1, Length - NumPosition - 1) 'actual command for high freq limit
+                                High_Freq_Limit = CDec(HighFreq)
+                            Case 6 'frequency command
+                                FreqCmd = TempStr.Substring(NumPosition + 1, Length - NumPosition - 1)
+                            Case 7
+                                ' FreqBase is 10 to the power (n - 3), the divisor SendFreq applies to
+                                ' Frequency: n = 0 gives 0.001, so 7050.000 is sent as the value
+                                ' 7050000; n = 3 gives 1 and the value is sent unchanged.
+                                FreqBase = 10 ^ (CInt(TempStr.Substring(NumPosition + 1, Length - NumPosition - 1)) - 3)
+                            Case 8
+                                FreqStepCmd = TempStr.Substring(NumPosition + 1, Length - NumPosition - 1)
+                            Case 9
+                                StepBase = 10 ^ CInt(TempStr.Substring(NumPosition + 1, Length - NumPosition - 1))
+                            Case 10 'mode select
+                                ModeCmd = TempStr.Substring(NumPosition + 1, Length - NumPosition - 1)
+                            Case 11
+                                ModeList.Enabled = True
+                                ReDim test2(25)
+                                Index = 0
+                                ReDim StrArray(30)
 
-                            StrSearch = TempStr.Substring(NumPosition + 1, Length - NumPosition - 1)
-                            j = 0
-                            ' The list is name,command pairs separated by "," or ";", e.g.
-                            ' "USB,1;LSB,2" gives names USB and LSB with commands "1" and "2".
-                            ' Names sit at even positions and commands at odd ones; a name with no
-                            ' command after it, as after a trailing separator, is dropped.
-                            StrArray = StrSearch.Split(Separator) 'Splits the modes from the rcf file
-                            'Now split out the Mode strings from the commands
-                            For index = 0 To (StrArray.Length \ 2) - 1
-                                Mode_String(index) = StrArray(index * 2)
-                                Mode_Cmd(index) = StrArray(index * 2 + 1)
-                                j = j + 1
-                            Next
-                            'Dump the modes string into the modes list box
-                            ModeList.Items.Clear()
-                            For index = 0 To (j - 1)
-                                ModeList.Items.Add(Mode_String(index))
-                            Next
-                            ' Setting SelectedIndex raises SelectedIndexChanged, which sends the
-                            ' first mode at once if the port is already open.
-                            ModeList.SelectedIndex = 0
-                        Case 12 'bandwidth
-                            ' BWList is enabled by the 12= line, not by 13=; without 12= the
-                            ' bandwidth list stays disabled and Connect does not send a bandwidth.
-                            BWList.Enabled = True
-                            BandWidthCmd = TempStr.Substring(NumPosition + 1, Length - NumPosition - 1)
-                        Case 13
-                            ReDim test2(25)
-                            Index = 0
-                            j = 0
-                            ReDim StrArray2(30)
+                                StrSearch = TempStr.Substring(NumPosition + 1, Length - NumPosition - 1)
+                                j = 0
+                                ' The list is name,command pairs separated by "," or ";", e.g.
+                                ' "USB,1;LSB,2" gives names USB and LSB with commands "1" and "2".
+                                ' Names sit at even positions and commands at odd ones; a name with no
+                                ' command after it, as after a trailing separator, is dropped.
+                                StrArray = StrSearch.Split(Separator) 'Splits the modes from the rcf file
+                                'Now split out the Mode strings from the commands
+                                For index = 0 To (StrArray.Length \ 2) - 1
+                                    Mode_String(index) = StrArray(index * 2)
+                                    Mode_Cmd(index) = StrArray(index * 2 + 1)
+                                    j = j + 1
+                                Next
+                                'Dump the modes string into the modes list box
+                                ModeList.Items.Clear()
+                                For index = 0 To (j - 1)
+                                    ModeList.Items.Add(Mode_String(index))
+                                Next
+                                ' Setting SelectedIndex raises SelectedIndexChanged, which sends the
+                                ' first mode at once if the port is already open.
+                                ModeList.SelectedIndex = 0
+                            Case 12 'bandwidth
+                                ' BWList is enabled by the 12= line, not by 13=; without 12= the
+                                ' bandwidth list stays disabled and Connect does not send a bandwidth.
+                                BWList.Enabled = True
+                                BandWidthCmd = TempStr.Substring(NumPosition + 1, Length - NumPosition - 1)
+                            Case 13
+                                ReDim test2(25)
+                                Index = 0
+                                j = 0
+                                ReDim StrArray2(30)
 
-                            StrSearch = TempStr.Substring(NumPosition + 1, Length - NumPosition - 1)
-                            StrArray2 = StrSearch.Split(Separator) 'Splits the bandwidths from the rcf file
-                            'Now split out the Bandwidth strings from the commands
-                            For index = 0 To (StrArray2.Length \ 2) - 1
-                                BandW_String(index) = StrArray2(index * 2)
-                                BandW_Cmd(index) = StrArray2(index * 2 + 1)
-                                j = j + 1
-                            Next
-                            'Dump the bandwidths string into the bandwidth list box
-                            BWList.Items.Clear()
-                            For index = 0 To (j - 1)
-                                BWList.Items.Add(BandW_String(index))
-                            Next
-                            BWList.SelectedIndex = 0
-                        Case 14 'mute on
-                            MuteonCmd = TempStr.Substring(NumPosition + 1, Length - NumPosition - 1)
-                        Case 15 'mute off
-                            MuteoffCmd = TempStr.Substring(NumPosition + 1, Length - NumPosition - 1)
-                        Case 16 'atten on
-                            AttnonCmd = TempStr.Substring(NumPosition + 1, Length - NumPosition - 1)
-                        Case 17 'atten off
-                            AttnoffCmd = TempStr.Substring(NumPosition + 1, Length - NumPosition - 1)
-                        Case 18 'Rx only
-                        Case Else
-                            ' Unknown case numbers show a message and parsing continues with the
-                            ' next line.
-                            MsgBox("not done yet")
-                    End Select
-                Else
-                    MsgBox("Radio File is in error")
+                                StrSearch = TempStr.Substring(NumPosition + 1, Length - NumPosition - 1)
+                                StrArray2 = StrSearch.Split(Separator) 'Splits the bandwidths from the rcf file
+                                'Now split out the Bandwidth strings from the commands
+                                For index = 0 To (StrArray2.Length \ 2) - 1
+                                    BandW_String(index) = StrArray2(index * 2)
+                                    BandW_Cmd(index) = StrArray2(index * 2 + 1)
+                                    j = j + 1
+                                Next
+                                'Dump the bandwidths string into the bandwidth list box
+                                BWList.Items.Clear()
+                                For index = 0 To (j - 1)
+                                    BWList.Items.Add(BandW_String(index))
+                                Next
+                                BWList.SelectedIndex = 0
+                            Case 14 'mute on
+                                MuteonCmd = TempStr.Substring(NumPosition + 1, Length - NumPosition - 1)
+                            Case 15 'mute off
+                                MuteoffCmd = TempStr.Substring(NumPosition + 1, Length - NumPosition - 1)
+                            Case 16 'atten on
+                                AttnonCmd = TempStr.Substring(NumPosition + 1, Length - NumPosition - 1)
+                            Case 17 'atten off
+                                AttnoffCmd = TempStr.Substring(NumPosition + 1, Length - NumPosition - 1)
+                            Case 18 'Rx only
+                            Case Else
+                                ' Unknown case numbers show a message and parsing continues with the
+                                ' next line.
+                                MsgBox("not done yet")
+                        End Select
+                    Else
+                        MsgBox("Radio File is in error")
+                    End If
                 End If
-            End If
-        Loop
-        reader.Close()
+            Loop
+        End Using
     End Sub
 
     Private Sub FolderBrowserDialog1_HelpRequest(ByVal sender As System.Object, ByVal e As System.EventArgs)
