@@ -22,8 +22,8 @@ Partial Class RadioSerialControl
     'Do not modify it using the code editor.
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
-        Me.COMPortToolStripMenuItem1 = New System.Windows.Forms.ToolStripMenuItem()
         Me.COMPortToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.RadioToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.OpenToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.CTSLamp = New System.Windows.Forms.Button()
         Me.ProgramExit = New System.Windows.Forms.ToolStripMenuItem()
@@ -63,18 +63,18 @@ Partial Class RadioSerialControl
         Me.MenuStrip1.SuspendLayout()
         Me.SuspendLayout()
         '
-        'COMPortToolStripMenuItem1
-        '
-        Me.COMPortToolStripMenuItem1.Name = "COMPortToolStripMenuItem1"
-        Me.COMPortToolStripMenuItem1.Size = New System.Drawing.Size(72, 20)
-        Me.COMPortToolStripMenuItem1.Text = "&COM Port"
-        '
         'COMPortToolStripMenuItem
         '
-        Me.COMPortToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.OpenToolStripMenuItem})
         Me.COMPortToolStripMenuItem.Name = "COMPortToolStripMenuItem"
-        Me.COMPortToolStripMenuItem.Size = New System.Drawing.Size(49, 20)
-        Me.COMPortToolStripMenuItem.Text = "&Radio"
+        Me.COMPortToolStripMenuItem.Size = New System.Drawing.Size(72, 20)
+        Me.COMPortToolStripMenuItem.Text = "&COM Port"
+        '
+        'RadioToolStripMenuItem
+        '
+        Me.RadioToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.OpenToolStripMenuItem})
+        Me.RadioToolStripMenuItem.Name = "RadioToolStripMenuItem"
+        Me.RadioToolStripMenuItem.Size = New System.Drawing.Size(49, 20)
+        Me.RadioToolStripMenuItem.Text = "&Radio"
         '
         'OpenToolStripMenuItem
         '
@@ -185,7 +185,7 @@ Partial Class RadioSerialControl
         '
         'MenuStrip1
         '
-        Me.MenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.FileToolStripMenuItem, Me.COMPortToolStripMenuItem, Me.COMPortToolStripMenuItem1})
+        Me.MenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.FileToolStripMenuItem, Me.RadioToolStripMenuItem, Me.COMPortToolStripMenuItem})
         Me.MenuStrip1.Location = New System.Drawing.Point(0, 0)
         Me.MenuStrip1.Name = "MenuStrip1"
         Me.MenuStrip1.Size = New System.Drawing.Size(724, 24)
@@ -434,8 +434,8 @@ Partial Class RadioSerialControl
         Me.PerformLayout()
 
     End Sub
-    Friend WithEvents COMPortToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents COMPortToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents RadioToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents OpenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents CTSLamp As System.Windows.Forms.Button
     Friend WithEvents ProgramExit As System.Windows.Forms.ToolStripMenuItem

@@ -228,7 +228,7 @@ Public Class RadioSerialControl
         Me.Close()
     End Sub
 
-    Private Sub COMPortToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles COMPortToolStripMenuItem.Click
+    Private Sub RadioToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioToolStripMenuItem.Click
 
     End Sub
 
@@ -389,7 +389,7 @@ Public Class RadioSerialControl
         RadioFileName = OpenFileDialog1.FileName
     End Sub
 
-    Private Sub COMPortToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles COMPortToolStripMenuItem1.Click
+    Private Sub COMPortToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles COMPortToolStripMenuItem.Click
         If COMPort.IsOpen = True Then
             'First turn off the modem leads
             RTSLamp.BackColor = Color.Gray

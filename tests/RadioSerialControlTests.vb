@@ -124,7 +124,7 @@ Public Class RadioSerialControlTests
     Sub ComPortMenuClosesThePortAndItsChoiceIsUsedByTheNextConnect()
         Connect()
         Dim SeenInDialog As String = ""
-        Answer(Sub() Radio.COMPortToolStripMenuItem1.PerformClick(), InDialog:=
+        Answer(Sub() Radio.COMPortToolStripMenuItem.PerformClick(), InDialog:=
             Sub()
                 SeenInDialog = Radio.COMPort.IsOpen & " " & Radio.RTSLamp.BackColor.Name & " " & Radio.DTRLamp.BackColor.Name
                 Settings.BaudRateBox.Text = "19200"
