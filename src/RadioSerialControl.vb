@@ -236,7 +236,7 @@ Public Class RadioSerialControl
         Dim StrArray() As String
         Dim StrArray2() As String
         Dim NumCmd As String
-        Dim CommaPosition As Integer
+        Dim CommentPosition As Integer
         Dim NumPosition As Integer
         Dim test2(25) As Char
         Dim Index As Integer
@@ -255,10 +255,10 @@ Public Class RadioSerialControl
             Do While reader.Peek() <> -1
                 TempStr = reader.ReadLine()     ' Read next line.
                 Length = Len(TempStr)
-                ' CommaPosition holds the position of "%"; a "%" anywhere on a line makes the whole
-                ' line a comment, so no command value can contain "%". Empty lines are skipped too.
-                CommaPosition = TempStr.IndexOf("%")  'Detect comments
-                If CommaPosition = -1 And Len(TempStr) > 0 Then  'Check if a comment
+                ' A "%" anywhere on a line makes the whole line a comment, so no command value can
+                ' contain "%". Empty lines are skipped too.
+                CommentPosition = TempStr.IndexOf("%")  'Detect comments
+                If CommentPosition = -1 And Len(TempStr) > 0 Then  'Check if a comment
                     test2 = New Char() {Chr(0)}
                     ' Only the first "=" splits the line, so a value may itself contain "=". A line
                     ' with no "=" reports an error and parsing carries on with the next line.
