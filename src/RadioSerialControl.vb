@@ -238,7 +238,6 @@ Public Class RadioSerialControl
         Dim NumCmd As String
         Dim CommentPosition As Integer
         Dim NumPosition As Integer
-        Dim test2(25) As Char
         Dim Index As Integer
         Dim Length As Integer
         Dim StrSearch As String
@@ -259,13 +258,11 @@ Public Class RadioSerialControl
                 ' contain "%". Empty lines are skipped too.
                 CommentPosition = TempStr.IndexOf("%")  'Detect comments
                 If CommentPosition = -1 And Len(TempStr) > 0 Then  'Check if a comment
-                    test2 = New Char() {Chr(0)}
                     ' Only the first "=" splits the line, so a value may itself contain "=". A line
                     ' with no "=" reports an error and parsing carries on with the next line.
                     NumPosition = TempStr.IndexOf("=") 'Get the command case number
                     If NumPosition <> -1 Then
-                        test2 = CType(TempStr.Substring(0, NumPosition), Char())  'Isolate the command case in a string
-                        NumCmd = New String(test2)
+                        NumCmd = TempStr.Substring(0, NumPosition)  'Isolate the command case in a string
                         ' The text before "=" must parse as an integer; anything else makes CInt throw
                         ' and ends the load.
                         Number = CInt(NumCmd)  'Convert the command case string to an integer for switching
@@ -309,10 +306,6 @@ Public Class RadioSerialControl
                                 ModeCmd = TempStr.Substring(NumPosition + 1, Length - NumPosition - 1)
                             Case 11
                                 ModeList.Enabled = True
-                                ReDim test2(25)
-                                Index = 0
-                                ReDim StrArray(30)
-
                                 StrSearch = TempStr.Substring(NumPosition + 1, Length - NumPosition - 1)
                                 j = 0
                                 ' The list is name,command pairs separated by "," or ";", e.g.
@@ -340,11 +333,7 @@ Public Class RadioSerialControl
                                 BWList.Enabled = True
                                 BandWidthCmd = TempStr.Substring(NumPosition + 1, Length - NumPosition - 1)
                             Case 13
-                                ReDim test2(25)
-                                Index = 0
                                 j = 0
-                                ReDim StrArray2(30)
-
                                 StrSearch = TempStr.Substring(NumPosition + 1, Length - NumPosition - 1)
                                 StrArray2 = StrSearch.Split(Separator) 'Splits the bandwidths from the rcf file
                                 'Now split out the Bandwidth strings from the commands
