@@ -79,9 +79,7 @@ Public Class RadioSerialControl
     ''' </summary>
     Private Sub Transmitter(ByVal sender As Object, ByVal e As System.EventArgs)
         'Transmits a string to the com port
-        Dim Index As Integer = 0
         Dim CMDArray() As Byte
-        Dim PortBuffer As Byte = 0
 
         If COMPort.IsOpen = True Then
             CMDArray = Utility.String2Bytes(TransmitString)
@@ -473,18 +471,15 @@ Public Class RadioSerialControl
         'This subroutine ensures that the frequency is in a HZ value and then applies the lead-in, lead-out
         'and trailer characters.
         Dim NewFreq As Decimal  'The unitless frequency value sent to radio
-        Dim StringBasedCmd As String  'The Frequency sent to the radio via the RS-232
         ' NewFreq is turned into text in en-US, so any decimal part is sent with a "." whatever the
         ' culture of the machine.
         NewFreq = Frequency / FreqBase 'Convert frequency to radio dependent value
         If COMPort.IsOpen Then
             If LeadTrail = "L" Then
-                StringBasedCmd = LeadIn & FreqCmd & NewFreq.ToString(System.Globalization.CultureInfo.CreateSpecificCulture("en-US")) & LeadOut
-                TransmitString = StringBasedCmd
+                TransmitString = LeadIn & FreqCmd & NewFreq.ToString(System.Globalization.CultureInfo.CreateSpecificCulture("en-US")) & LeadOut
                 Transmitter(sender, e)
             Else
-                StringBasedCmd = LeadIn & NewFreq.ToString(System.Globalization.CultureInfo.CreateSpecificCulture("en-US")) & FreqCmd & LeadOut
-                TransmitString = StringBasedCmd
+                TransmitString = LeadIn & NewFreq.ToString(System.Globalization.CultureInfo.CreateSpecificCulture("en-US")) & FreqCmd & LeadOut
                 Transmitter(sender, e)
             End If
         Else
@@ -653,15 +648,12 @@ Public Class RadioSerialControl
     ''' next Connect.
     ''' </summary>
     Private Sub ModeList_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ModeList.SelectedIndexChanged
-        Dim x As Integer = ModeList.SelectedIndex
         If COMPort.IsOpen Then
             SendMode(sender, e)
         End If
     End Sub
 
     Private Sub BWList_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BWList.SelectedIndexChanged
-
-        Dim x As Integer = BWList.SelectedIndex
         If COMPort.IsOpen Then
             SendBW(sender, e)
         End If
