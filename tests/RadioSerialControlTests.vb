@@ -163,7 +163,7 @@ Public Class RadioSerialControlTests
         For Each Lamp As Button In {Radio.RTSLamp, Radio.DTRLamp, Radio.DSRLamp, Radio.CTSLamp}
             Assert.Equal(Color.LightGreen, Lamp.BackColor)
         Next
-        Assert.Equal(ConnectSends, Sent(15))
+        Assert.Equal(ConnectSends, Sent(ConnectSends.Length))
         Assert.Equal("DISCONNECT", Radio.ConnectButton.Text)
         Radio.DSRLamp.BackColor = Color.Gray
         OnPortThread("ModemLamps")
@@ -238,7 +238,7 @@ Public Class RadioSerialControlTests
     Sub ReceivedShowsWhatTheRadioSendsBackAndClearEmptiesIt()
         Connect()
         For Wait As Integer = 1 To 30
-            If Radio.COMPort.BytesToRead >= 15 Then Exit For
+            If Radio.COMPort.BytesToRead >= ConnectSends.Length Then Exit For
             Threading.Thread.Sleep(100)
         Next
         OnPortThread("Receiver")
