@@ -312,15 +312,15 @@ Public Class RadioSerialControl
                                 ' command after it, as after a trailing separator, is dropped.
                                 StrArray = StrSearch.Split(Separator) 'Splits the modes from the rcf file
                                 'Now split out the Mode strings from the commands
-                                For index = 0 To (StrArray.Length \ 2) - 1
-                                    Mode_String(index) = StrArray(index * 2)
-                                    Mode_Cmd(index) = StrArray(index * 2 + 1)
+                                For Index = 0 To (StrArray.Length \ 2) - 1
+                                    Mode_String(Index) = StrArray(Index * 2)
+                                    Mode_Cmd(Index) = StrArray(Index * 2 + 1)
                                     j = j + 1
                                 Next
                                 'Dump the modes string into the modes list box
                                 ModeList.Items.Clear()
-                                For index = 0 To (j - 1)
-                                    ModeList.Items.Add(Mode_String(index))
+                                For Index = 0 To (j - 1)
+                                    ModeList.Items.Add(Mode_String(Index))
                                 Next
                                 ' Setting SelectedIndex raises SelectedIndexChanged, which sends the
                                 ' first mode at once if the port is already open.
@@ -335,15 +335,15 @@ Public Class RadioSerialControl
                                 StrSearch = TempStr.Substring(NumPosition + 1, Length - NumPosition - 1)
                                 StrArray2 = StrSearch.Split(Separator) 'Splits the bandwidths from the rcf file
                                 'Now split out the Bandwidth strings from the commands
-                                For index = 0 To (StrArray2.Length \ 2) - 1
-                                    BandW_String(index) = StrArray2(index * 2)
-                                    BandW_Cmd(index) = StrArray2(index * 2 + 1)
+                                For Index = 0 To (StrArray2.Length \ 2) - 1
+                                    BandW_String(Index) = StrArray2(Index * 2)
+                                    BandW_Cmd(Index) = StrArray2(Index * 2 + 1)
                                     j = j + 1
                                 Next
                                 'Dump the bandwidths string into the bandwidth list box
                                 BWList.Items.Clear()
-                                For index = 0 To (j - 1)
-                                    BWList.Items.Add(BandW_String(index))
+                                For Index = 0 To (j - 1)
+                                    BWList.Items.Add(BandW_String(Index))
                                 Next
                                 BWList.SelectedIndex = 0
                             Case 14 'mute on
